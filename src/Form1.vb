@@ -42,6 +42,7 @@ Public Class Form1
         Dim fetionall As Object = fetion.ContactControl.getAllContactList()
         System.Threading.Thread.Sleep(1000)
         Dim rowIndex As Short
+        Grid_FriendList.Rows.Clear()
         ' The loop runs zero times for an empty list. The counter is a Short, so more than 32767
         ' contacts overflows.
         For rowIndex = 0 To CType(fetionall.Count - 1, Short)
