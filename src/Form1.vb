@@ -4,7 +4,13 @@ Public Class Form1
     ''' <summary>
     ''' One SDK instance holds the session for login, contacts, sending and logout.
     ''' </summary>
-    Dim fetion As New FetionSDK
+    Dim WithEvents fetion As New FetionSDK
+    ''' <summary>The latest message that the SDK handed on; Nothing until one arrives.</summary>
+    Dim received As [Event].SDK_ReceiveMessageEventArgs
+
+    Private Sub fetion_SDK_ReceiveMessage(ByVal sender As Object, ByVal fe As [Event].SDK_ReceiveMessageEventArgs) Handles fetion.SDK_ReceiveMessage
+        received = fe
+    End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         GroupBox_Main.Visible = False
         GroupBox_Login.Visible = True
@@ -79,7 +85,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim sdk As [Event].SDK_ReceiveMessageEventArgs = Nothing
+        Dim sdk As [Event].SDK_ReceiveMessageEventArgs = received
         RaiseEvent SDK_ReceiveMessage(sender, sdk)
         On Error Resume Next
         MsgBox(sdk.Message)

@@ -129,4 +129,30 @@ Public Class Form1Tests
         Assert.Equal("对不住，发送失败！", Send("1002", "还在吗").Text)
         Assert.Empty(Inbox("1002"))
     End Sub
+
+    <Fact>
+    Public Sub ReceiveShowsTheMessageAContactSent()
+        LogIn("1001", "p1")
+        Dim contact As New NullStudio.Fetion_SDK.FetionSDK
+        contact.AccountManager.FillUserIdAndPassword("1002", "p2", False)
+        Assert.True(contact.AccountManager.Login)
+        Assert.NotEqual(0, contact.ContactControl.SendIM.SendIM("1001", "乙来信"))
+        Dim shown As String = Nothing
+        AddHandler form.SDK_ReceiveMessage, Sub(sender, fe) If fe IsNot Nothing Then shown = fe.Message
+        ' The click shows the message in a message box; this timer closes it.
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form).ToList
+                                            box.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            For tries = 1 To 50
+                If shown IsNot Nothing Then Exit For
+                Threading.Thread.Sleep(100)
+                Click("Button1")
+            Next
+        End Using
+        Assert.Equal("乙来信", shown)
+    End Sub
 End Class

@@ -2,12 +2,44 @@
 ' Form1 calls. It does the Fetion server's part on the folder named by FETION_SERVER_DIR:
 ' accounts.txt (UTF-8) holds one account a line, "FetionNo,MobileNo,Password,DisplayName,Contacts",
 ' Contacts being the contacts' Fetion numbers separated by spaces, and inbox/<FetionNo>/ holds one
-' file a message sent to that account.
+' file a message sent to that account, which SDK_ReceiveMessage hands on while that account is
+' logged in.
 Public Class FetionSDK
     Public ReadOnly AccountManager As New AccountManager(Me)
     Public ReadOnly ContactControl As New ContactControl(Me)
+    Public Event SDK_ReceiveMessage(ByVal sender As Object, ByVal fe As [Event].SDK_ReceiveMessageEventArgs)
     ''' <summary>The logged-in account's Fetion number; Nothing while logged out.</summary>
     Friend UserNo As String
+    Private inboxTimer As Threading.Timer
+    ''' <summary>The logged-in account's inbox on the server it logged in to; Nothing while logged out.</summary>
+    Private inbox As String
+    Private ReadOnly inboxLock As New Object
+
+    ''' <summary>Logs the account with Fetion number fetionNo in, or logs out for Nothing.</summary>
+    Friend Sub SetUser(ByVal fetionNo As String)
+        SyncLock inboxLock
+            UserNo = fetionNo
+            inbox = If(fetionNo Is Nothing, Nothing, ServerPath("inbox", fetionNo))
+            If inboxTimer IsNot Nothing Then inboxTimer.Dispose()
+            inboxTimer = If(fetionNo Is Nothing, Nothing, New Threading.Timer(AddressOf DeliverInbox, Nothing, 0, 500))
+        End SyncLock
+    End Sub
+
+    ''' <summary>Raises SDK_ReceiveMessage for each message in the inbox, oldest first, taking it out.</summary>
+    Private Sub DeliverInbox(ByVal state As Object)
+        SyncLock inboxLock
+            If inbox Is Nothing OrElse Not Directory.Exists(inbox) Then Return
+            Try
+                For Each message In Directory.GetFiles(inbox, "*.txt").OrderBy(Function(f) f, StringComparer.Ordinal)
+                    Dim text = File.ReadAllText(message)
+                    File.Delete(message)
+                    RaiseEvent SDK_ReceiveMessage(Me, New [Event].SDK_ReceiveMessageEventArgs(text))
+                Next
+            Catch ex As IOException
+                ' The folder or a message went away meanwhile, taken by another session: the next tick goes on.
+            End Try
+        End SyncLock
+    End Sub
 
     Friend Shared Function ServerPath(ByVal ParamArray parts As String()) As String
         Return Path.Combine({Environment.GetEnvironmentVariable("FETION_SERVER_DIR")}.Concat(parts).ToArray)
@@ -57,7 +89,7 @@ Public Class AccountManager
     Public Function Login() As Boolean
         Dim account = FetionSDK.FindAccount(userId)
         If account Is Nothing OrElse account(2) <> password Then Return False
-        sdk.UserNo = account(0)
+        sdk.SetUser(account(0))
         Return True
     End Function
 
@@ -65,7 +97,7 @@ Public Class AccountManager
         If sdk.UserNo Is Nothing Then
             Login()
         Else
-            sdk.UserNo = Nothing
+            sdk.SetUser(Nothing)
         End If
     End Sub
 End Class
@@ -126,5 +158,9 @@ Namespace [Event]
     Public Class SDK_ReceiveMessageEventArgs
         Inherits EventArgs
         Public ReadOnly Message As String
+
+        Friend Sub New(ByVal message As String)
+            Me.Message = message
+        End Sub
     End Class
 End Namespace
