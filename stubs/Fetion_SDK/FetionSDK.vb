@@ -63,8 +63,8 @@ Public Class FetionSDK
     Friend Function Deliver(ByVal id As String, ByVal text As String) As Integer
         Dim contact = Contacts().FirstOrDefault(Function(a) a(0) = id OrElse a(1) = id)
         If contact Is Nothing Then Return 0
-        Dim inbox = Directory.CreateDirectory(ServerPath("inbox", contact(0))).FullName
-        Dim name = Path.Combine(inbox, DateTime.UtcNow.Ticks.ToString("D19") & "-" & Guid.NewGuid.ToString("N"))
+        Dim folder = Directory.CreateDirectory(ServerPath("inbox", contact(0))).FullName
+        Dim name = Path.Combine(folder, DateTime.UtcNow.Ticks.ToString("D19") & "-" & Guid.NewGuid.ToString("N"))
         File.WriteAllText(name & ".tmp", text)
         File.Move(name & ".tmp", name & ".txt")
         Return 1
