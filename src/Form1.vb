@@ -5,7 +5,7 @@ Public Class Form1
     ''' One SDK instance holds the session for login, contacts, sending and logout.
     ''' </summary>
     Dim WithEvents fetion As New FetionSDK
-    ''' <summary>The latest message that the SDK handed on; Nothing until one arrives.</summary>
+    ''' <summary>The latest message that the SDK handed on; Nothing until one arrives and after logging off.</summary>
     Dim received As [Event].SDK_ReceiveMessageEventArgs
 
     Private Sub fetion_SDK_ReceiveMessage(ByVal sender As Object, ByVal fe As [Event].SDK_ReceiveMessageEventArgs) Handles fetion.SDK_ReceiveMessage
@@ -42,6 +42,10 @@ Public Class Form1
 
     Private Sub Button_LogoOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_LogoOff.Click
         fetion.AccountManager.LoginOrLogout()
+        received = Nothing
+        GroupBox_Main.Visible = False
+        GroupBox_Login.Visible = True
+        Btn_Login.Enabled = True
     End Sub
 
     Private Sub Button_ReadFriend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_ReadFriend.Click
@@ -92,7 +96,7 @@ Public Class Form1
     End Sub
     Private Sub Grid_FriendList_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid_FriendList.CellContentClick
         ' Cell 1 is the service number column, so sending always addresses the service number.
-        Txt_SendID.Text = Grid_FriendList.CurrentRow.Cells(1).Value.ToString
+        Txt_SendID.Text = CStr(Grid_FriendList.CurrentRow.Cells(1).Value)
     End Sub
 
 End Class

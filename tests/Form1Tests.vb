@@ -123,11 +123,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub AfterLogOffASendFails()
+    Public Sub LogOffEndsTheSessionAndTheLoginBoxTakesAnotherUser()
         LogIn("1001", "p1")
         Click("Button_LogoOff")
-        Assert.Equal("对不住，发送失败！", Send("1002", "还在吗").Text)
-        Assert.Empty(Inbox("1002"))
+        Assert.False(Find(Of GroupBox)("GroupBox_Main").Visible)
+        Assert.True(Find(Of GroupBox)("GroupBox_Login").Visible)
+        Dim contact As New NullStudio.Fetion_SDK.FetionSDK
+        contact.AccountManager.FillUserIdAndPassword("1002", "p2", False)
+        contact.AccountManager.Login()
+        contact.ContactControl.SendIM.SendIM("1001", "还在吗")
+        ' A session still open for 1001 would take the message out of its inbox.
+        Threading.Thread.Sleep(1500)
+        Assert.Equal({"还在吗"}, Inbox("1001"))
+        Assert.Equal("已经登陆成功", LogIn("1002", "p2"))
     End Sub
 
     <Fact>
@@ -152,7 +160,13 @@ Public Class Form1Tests
                 Threading.Thread.Sleep(100)
                 Click("Button1")
             Next
+            Assert.Equal("乙来信", shown)
+            ' The next user of the form is not shown the message.
+            Click("Button_LogoOff")
+            LogIn("1001", "p1")
+            shown = Nothing
+            Click("Button1")
         End Using
-        Assert.Equal("乙来信", shown)
+        Assert.Null(shown)
     End Sub
 End Class
