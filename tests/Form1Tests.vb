@@ -49,6 +49,14 @@ Public Class Form1Tests
         Return Find(Of Label)("Label_SendOkOrNOt")
     End Function
 
+    ''' <summary>Sends an IM from a second session of its own, logged in as 1002.</summary>
+    Private Shared Function SendFrom1002(ByVal id As String, ByVal text As String) As Integer
+        Dim contact As New NullStudio.Fetion_SDK.FetionSDK
+        contact.AccountManager.FillUserIdAndPassword("1002", "p2", False)
+        Assert.True(contact.AccountManager.Login)
+        Return contact.ContactControl.SendIM.SendIM(id, text)
+    End Function
+
     Private Function Inbox(ByVal fetionNo As String) As String()
         Dim folder = Path.Combine(server, "inbox", fetionNo)
         If Not Directory.Exists(folder) Then Return {}
@@ -128,10 +136,7 @@ Public Class Form1Tests
         Click("Button_LogoOff")
         Assert.False(Find(Of GroupBox)("GroupBox_Main").Visible)
         Assert.True(Find(Of GroupBox)("GroupBox_Login").Visible)
-        Dim contact As New NullStudio.Fetion_SDK.FetionSDK
-        contact.AccountManager.FillUserIdAndPassword("1002", "p2", False)
-        contact.AccountManager.Login()
-        contact.ContactControl.SendIM.SendIM("1001", "还在吗")
+        SendFrom1002("1001", "还在吗")
         ' A session still open for 1001 would take the message out of its inbox.
         Threading.Thread.Sleep(1500)
         Assert.Equal({"还在吗"}, Inbox("1001"))
@@ -141,10 +146,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub ReceiveShowsTheMessageAContactSent()
         LogIn("1001", "p1")
-        Dim contact As New NullStudio.Fetion_SDK.FetionSDK
-        contact.AccountManager.FillUserIdAndPassword("1002", "p2", False)
-        Assert.True(contact.AccountManager.Login)
-        Assert.NotEqual(0, contact.ContactControl.SendIM.SendIM("1001", "乙来信"))
+        Assert.NotEqual(0, SendFrom1002("1001", "乙来信"))
         Dim shown As String = Nothing
         AddHandler form.SDK_ReceiveMessage, Sub(sender, fe) If fe IsNot Nothing Then shown = fe.Message
         ' The click shows the message in a message box; this timer closes it.
