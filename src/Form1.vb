@@ -21,7 +21,7 @@ Public Class Form1
 
     Private Sub Btn_Login_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Login.Click
 
-        fetion.AccountManager.FillUserIdAndPassword(Txt_User.Text.ToString, Txt_Password.Text.ToString, False)
+        fetion.AccountManager.FillUserIdAndPassword(Txt_User.Text, Txt_Password.Text, False)
 
         Label_LoginPrompt.Text = "正在登陆……"
         System.Threading.Thread.Sleep(500)
@@ -55,7 +55,7 @@ Public Class Form1
         Grid_FriendList.Rows.Clear()
         ' The loop runs zero times for an empty list. The counter is a Short, so more than 32767
         ' contacts overflows.
-        For rowIndex = 0 To CType(fetionall.Count - 1, Short)
+        For rowIndex = 0 To fetionall.Count - 1
             Grid_FriendList.Rows.Add()
             Grid_FriendList.Rows.Item(rowIndex).Cells(0).Value = fetionall(rowIndex).DisplayName
             ' Cell indices follow the grid's column order (Column1, Column3, Column2), so cell 1
@@ -70,9 +70,9 @@ Public Class Form1
     Private Sub Btn_SendIM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_SendIM.Click
         Dim ReturnCode As Short
         If RadioButton_IM.Checked = True Then
-            ReturnCode = CType(fetion.ContactControl.SendIM.SendIM(Txt_SendID.Text.ToString, Txt_SendContent.Text.ToString), Short)
+            ReturnCode = fetion.ContactControl.SendIM.SendIM(Txt_SendID.Text, Txt_SendContent.Text)
         Else
-            ReturnCode = CType(fetion.ContactControl.SendSMS.SendSMS(Txt_SendID.Text.ToString, Txt_SendContent.Text.ToString), Short)
+            ReturnCode = fetion.ContactControl.SendSMS.SendSMS(Txt_SendID.Text, Txt_SendContent.Text)
         End If
 
         Btn_SendIM.Enabled = False
