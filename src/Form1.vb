@@ -89,10 +89,9 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim sdk As [Event].SDK_ReceiveMessageEventArgs = received
-        RaiseEvent SDK_ReceiveMessage(sender, sdk)
+        RaiseEvent SDK_ReceiveMessage(sender, received)
         On Error Resume Next
-        MsgBox(sdk.Message)
+        MsgBox(received.Message)
     End Sub
     Private Sub Grid_FriendList_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid_FriendList.CellContentClick
         ' Cell 1 is the service number column, so sending always addresses the service number.
